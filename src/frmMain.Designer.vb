@@ -32,14 +32,14 @@ Partial Class frmMain
         Me.pn_Dungeon.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pn_Dungeon.Location = New System.Drawing.Point(0, 0)
         Me.pn_Dungeon.Name = "pn_Dungeon"
-        Me.pn_Dungeon.Size = New System.Drawing.Size(784, 562)
+        Me.pn_Dungeon.Size = New System.Drawing.Size(640, 480)
         Me.pn_Dungeon.TabIndex = 0
         '
         'frmMain
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(784, 562)
+        Me.ClientSize = New System.Drawing.Size(640, 480)
         Me.Controls.Add(Me.pn_Dungeon)
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!)
         Me.Name = "frmMain"
