@@ -64,6 +64,7 @@ Partial Class CircleRoom
         Me.lbl_RoomName.Name = "lbl_RoomName"
         Me.lbl_RoomName.Size = New System.Drawing.Size(2, 13)
         Me.lbl_RoomName.TabIndex = 3
+        Me.lbl_RoomName.UseCompatibleTextRendering = True
         Me.lbl_RoomName.Visible = False
         '
         'pn_Resize

@@ -93,6 +93,18 @@ Public Class CircleRoom
     End Sub
     Private Sub ProcessRoomMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim currpos As Point = Me.PointToClient(Cursor.Position)
+        ' A moved room keeps the press point (Offset) under the cursor; a resized room puts its
+        ' bottom-right corner there.
+        If (MovingRoom Is Me) Then
+            Me.Location = New Point(Me.Left + currpos.X - Offset.X, Me.Top + currpos.Y - Offset.Y)
+        ElseIf (ResizeRoom Is Me) Then
+            Me.Size = New Size(currpos.X, currpos.Y)
+            window_Data.UpdateSizeInfo()
+        End If
+    End Sub
+    Private Sub pn_Resize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pn_Resize.MouseMove
+        ProcessRoomMouseMove(sender, e)
+
     End Sub
     Private Sub pn_Resize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pn_Resize.MouseDown
         ProcessRoomMouseDown(sender, e)

@@ -84,6 +84,7 @@ Public Module Core
                 Return mName
             End Get
             Set(ByVal value As String)
+                mName = value
             End Set
         End Property
 

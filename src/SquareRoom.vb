@@ -151,6 +151,19 @@ Public Class SquareRoom
 
         Dim v_Cursor As Point = Me.PointToClient(Cursor.Position)
 
+        ' A moved room keeps the press point (Offset) under the cursor; a resized room puts its
+        ' bottom-right corner there.
+        If Core.MovingRoom Is Me Then
+            Me.Location = New Point(Me.Left + v_Cursor.X - Core.Offset.X, Me.Top + v_Cursor.Y - Core.Offset.Y)
+        ElseIf Core.ResizeRoom Is Me Then
+            Me.Size = New Size(v_Cursor.X, v_Cursor.Y)
+            Core.window_Data.UpdateSizeInfo()
+        End If
+
+    End Sub
+
+    Private Sub pn_Resize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pn_Resize.MouseMove
+        ProcessRoomMouseMove(sender, e)
     End Sub
 
     Private Sub pn_Resize_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pn_Resize.MouseDown

@@ -214,10 +214,9 @@ Public Class frmData
 
     Private Sub btn_BackColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_BackColor.Click
         Dim dColor As New ColorDialog       ' make a new color dialog
-        ' The dialog always opens on white, and its result is not checked, so cancelling applies
-        ' white to the room.
+        ' The dialog always opens on white; cancelling it leaves the room's colour as it is.
         dColor.Color = Color.White          ' set selected color to white
-        dColor.ShowDialog()                 ' show color selection dialog
+        If dColor.ShowDialog() <> DialogResult.OK Then Exit Sub     ' show color selection dialog
         pn_BackColor.BackColor = dColor.Color   ' set the new backcolor
 
         ' set the backcolor for the selected room
