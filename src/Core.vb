@@ -278,7 +278,7 @@ Public Module Core
             'Loop through each level.
             Dim TEMP_LEVEL As String = HTML_LEVEL
             ' Renders and saves this level's image before the template refers to it.
-            CreateMapOfLevel(level.Level, dir & "\level" & level.Level & ".png")
+            CreateMapOfLevel(level.Level, Path.Combine(dir, "level" & level.Level & ".png"))
             TEMP_LEVEL = TEMP_LEVEL.Replace("%%LevelImage%%", "level" & level.Level & ".png")
             TEMP_LEVEL = TEMP_LEVEL.Replace("%%LevelName%%", "Level " & level.Level)
             Dim TEMP_ROOMLOOP As String = ""

@@ -169,6 +169,7 @@ Public Class frmData
         ' The + is evaluated before the &, so with 2 entries the new title is "Level 3". Titles
         ' come from the count, not from existing names.
         ldTemp.Title = "Level " & cmb_Levels.Items.Count + 1
+        ldTemp.Level = Levels.Count                                 ' a level's number is its place in Levels
         cmb_Levels.Items.Add(ldTemp.Title)
         Levels.Add(ldTemp)
     End Sub
@@ -181,6 +182,9 @@ Public Class frmData
             ' index used against Levels.
             Levels.RemoveAt(cmb_Levels.SelectedIndex)                   ' delete selected level
             cmb_Levels.Items.RemoveAt(cmb_Levels.SelectedIndex)         ' remove it from combo
+            For i As Integer = 0 To Levels.Count - 1                    ' renumber the levels after it
+                Levels(i).Level = i
+            Next
 
             cmb_Levels.SelectedIndex = iNewIndex                        ' change selection combo box
             CurrentLevel = cmb_Levels.SelectedIndex                     ' updated current level

@@ -81,13 +81,17 @@ Public Class frmMain
 
     ''' <summary>
     ''' Clears the canvas and the current level's selection, then shows the rooms of CurrentLevel.
+    ''' CurrentLevel is -1 while Mono's level list has lost its selection, as when the selected
+    ''' level is removed from it; then the canvas stays empty.
     ''' </summary>
     Public Sub RefreshLevel()
         pn_Dungeon.Controls.Clear()
         SelectedRoom = Nothing
-        For Each rdTemp As RoomData In Levels(CurrentLevel).Rooms
-            AddRoomControl(rdTemp)
-        Next
+        If CurrentLevel >= 0 Then
+            For Each rdTemp As RoomData In Levels(CurrentLevel).Rooms
+                AddRoomControl(rdTemp)
+            Next
+        End If
         window_Data.UpdateRoomInfo()
     End Sub
 
