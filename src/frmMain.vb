@@ -11,6 +11,15 @@ Public Class frmMain
         window_Data.Location = New Point(Me.Right, Me.Top)      ' the tool window stands beside the map
         window_Data.Show(Me)
         DoNew(False)                                            ' start with one empty level
+
+        ' Ask the site once for its newest version; no answer leaves the link as it is.
+        If CheckedOnce.Length = 0 Then
+            CheckedOnce = CheckForNewVersion()
+            If CheckedOnce.Length > 0 And CheckedOnce <> Version Then
+                window_Data.lbl_NewVersion.Text = "Version " & CheckedOnce & " is available: click here to get it."
+                window_Data.lbl_NewVersion.ForeColor = Color.Green
+            End If
+        End If
     End Sub
 
 #End Region
