@@ -14,4 +14,11 @@ Module Program
             Return mMain
         End Get
     End Property
+
+    ''' <summary>
+    ''' Raises the main window's Load again, as its first Show did.
+    ''' </summary>
+    Public Sub RaiseLoad()
+        GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {EventArgs.Empty})
+    End Sub
 End Module

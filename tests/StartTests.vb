@@ -1,11 +1,8 @@
-Imports System.Reflection
-
 Public Class StartTests
     <Fact>
     Public Sub LoadLeavesOneLevelAndTheHelpTexts()
         Levels.Add(New LevelData)
-        ' Raises the main window's Load again, as its first Show did.
-        GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {EventArgs.Empty})
+        RaiseLoad()
 
         Assert.Equal(1, Levels.Count)
         Assert.Equal("Level 1", Levels(0).Title)

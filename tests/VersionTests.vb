@@ -1,6 +1,5 @@
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 
 Public Class VersionTests
     Implements IDisposable
@@ -39,7 +38,7 @@ Public Class VersionTests
     Public Sub NewerVersionIsShownOnLoadAndNoServerGivesNothing()
         Answer("2.5")
         CheckedOnce = ""
-        GetType(Form).GetMethod("OnLoad", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {EventArgs.Empty})
+        RaiseLoad()
 
         Assert.Equal("2.5", CheckedOnce)
         Assert.Contains("/crawlnotes/version.txt", RequestLine)
