@@ -384,7 +384,7 @@ Public Module Core
             ' Set the map image!
             Map = New Bitmap(frmMain.pn_Dungeon.Width, frmMain.pn_Dungeon.Height, Imaging.PixelFormat.Format32bppPArgb)
             Dim re As New Rectangle(0, 0, frmMain.pn_Dungeon.Width, frmMain.pn_Dungeon.Height)
-            frmMain.pn_Dungeon.DrawToBitmap(Map, re)
+            DrawWithChildren(frmMain.pn_Dungeon, Map, re)
             'Now get the small bit to place.
             Dim smallMap As New Bitmap(window_Data.pn_Map.Width, window_Data.pn_Map.Height, Imaging.PixelFormat.Format32bppPArgb)
             Dim smallG As Graphics = Graphics.FromImage(smallMap)
@@ -399,6 +399,21 @@ Public Module Core
             smallG.Dispose()
             Map.Dispose()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Draws a control into bounds, then each visible child at its place on it, and their children
+    ''' in turn; the last of a Controls collection is drawn first, so the first stands on top.
+    ''' Mono's DrawToBitmap draws the control alone, none of its child controls.
+    ''' </summary>
+    Private Sub DrawWithChildren(ByVal ctl As Control, ByVal bmp As Bitmap, ByVal bounds As Rectangle)
+        ctl.DrawToBitmap(bmp, bounds)
+        For i As Integer = ctl.Controls.Count - 1 To 0 Step -1
+            Dim child As Control = ctl.Controls(i)
+            If child.Visible Then
+                DrawWithChildren(child, bmp, New Rectangle(bounds.X + child.Left, bounds.Y + child.Top, child.Width, child.Height))
+            End If
+        Next
     End Sub
 
     ''' <summary>

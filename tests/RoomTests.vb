@@ -100,4 +100,21 @@ Public Class RoomTests
         Assert.Equal(Color.Red, room.ShapeBackColor)
         Assert.Equal(FillStyle.Cross, room.ShapeFillStyle)
     End Sub
+
+    <Fact>
+    Public Sub MapTabPictureShowsTheRoomsOnTheCanvas()
+        Main.DoNew(False)
+        Dim room As Object = PlaceRoom(enumRoomShapes.Square, 128, 96)
+        room.ShapeBackColor = Color.Red
+        room.FixColors()
+        window_Data.tc_Data.SelectedTab = window_Data.MapTab
+
+        CreateMap()
+
+        ' The 640 by 480 canvas is scaled to the 264 by 264 picture.
+        Dim map As Bitmap = window_Data.pn_Map.BackgroundImage
+        Dim scaleX As Double = map.Width / Main.pn_Dungeon.Width, scaleY As Double = map.Height / Main.pn_Dungeon.Height
+        Assert.Equal(Color.Red.ToArgb(), map.GetPixel(CInt(160 * scaleX), CInt(128 * scaleY)).ToArgb())
+        Assert.Equal(Color.DimGray.ToArgb(), map.GetPixel(CInt(400 * scaleX), CInt(300 * scaleY)).ToArgb())
+    End Sub
 End Class
