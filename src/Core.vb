@@ -330,7 +330,8 @@ Public Module Core
     End Sub
 
     ''' <summary>
-    ''' A missing file leaves Levels unchanged. A file without a version sets Levels to Nothing.
+    ''' A missing file leaves Levels unchanged. A file that is not a map, or has no version, sets
+    ''' Levels to Nothing.
     ''' </summary>
     Public Sub LoadCrawlNotesFile(ByVal filename As String)
         If My.Computer.FileSystem.FileExists(filename) Then
@@ -338,7 +339,11 @@ Public Module Core
             'Get some data from the file.
             Dim x As New XmlSerializer(data.GetType(), "")
             Dim fs As New FileStream(filename, FileMode.Open)
-            data = CType(x.Deserialize(fs), SaveFileData)
+            Try
+                data = CType(x.Deserialize(fs), SaveFileData)
+            Catch ex As InvalidOperationException
+                ' Not a map: data keeps no version.
+            End Try
             fs.Close()
             If Not data.CrawlNotesVersion Is Nothing Then
                 Levels = data.Levels

@@ -73,6 +73,12 @@ Public Class FileTests
         System.IO.File.WriteAllText(file, "<?xml version=""1.0""?><SaveFileData><Title>x</Title></SaveFileData>")
         LoadCrawlNotesFile(file)
         Assert.Null(Levels)
+
+        ' A file that is no XML at all is no map either.
+        Levels = before
+        System.IO.File.WriteAllText(file, "hello, not a map")
+        LoadCrawlNotesFile(file)
+        Assert.Null(Levels)
     End Sub
 
     <Fact>
