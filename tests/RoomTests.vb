@@ -59,6 +59,19 @@ Public Class RoomTests
         Assert.Equal("A key", room.Tag.Items)
         Assert.True(room.Tag.IsCorridor)
         Assert.Equal("Guard room", room.Text)
+
+        ' Cancelling the colour dialog leaves the room's colour as it was.
+        Dim shape As Object = room
+        shape.ShapeBackColor = Color.Red
+        Dim closer As New Timer With {.Interval = 500}
+        AddHandler closer.Tick, Sub()
+                                    closer.Stop()
+                                    Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.Cancel
+                                End Sub
+        closer.Start()
+        window_Data.tc_Data.SelectedTab = window_Data.TabPage5
+        window_Data.btn_BackColor.PerformClick()
+        Assert.Equal(Color.Red, shape.ShapeBackColor)
     End Sub
 
     <Fact>
