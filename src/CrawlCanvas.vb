@@ -28,7 +28,9 @@ Public Class CrawlCanvas
 
     'Overides the original location and substitues it with the current one
     Protected Overrides Function ScrollToControl(ByVal activeControl As System.Windows.Forms.Control) As System.Drawing.Point
-        ' Returning the stored position stops the panel jumping to a focused control.
+        ' Returning the current position stops the panel jumping to a focused control. It is read
+        ' afresh, as the mouse wheel and code move the panel without a Scroll event.
+        newLocation = Me.DisplayRectangle.Location
         Return newLocation
     End Function
 
