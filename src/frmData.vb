@@ -130,6 +130,7 @@ Public Class frmData
             rtb_Creatures.Text = ""
             rtb_Items.Text = ""
             cb_Corridor.Checked = False
+            UpdateSizeInfo()
         End If
 
         Updating = False
