@@ -144,6 +144,7 @@ Public Class CircleRoom
         ' The text is measured up to 1000 pixels wide so the label is centred on its real text
         ' width.
         lbl_RoomName.Left = (Me.Width / 2 - g.MeasureString(lbl_RoomName.Text, lbl_RoomName.Font, 1000).Width / 2)
+        g.Dispose()
         ' An empty name hides the label.
         If (lbl_RoomName.Text.Length = 0) Then
             lbl_RoomName.Hide()

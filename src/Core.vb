@@ -368,14 +368,16 @@ Public Module Core
         Dim data As New SaveFileData()
         data.CrawlNotesVersion = Version
         data.Levels = Levels
+        Dim fs As FileStream = Nothing
         Try
             Dim x As New XmlSerializer(data.GetType(), "")
             ' FileMode.Create replaces any existing file completely.
-            Dim fs As New FileStream(filename, FileMode.Create)
+            fs = New FileStream(filename, FileMode.Create)
             x.Serialize(fs, data)
             fs.Close()
             data = Nothing
         Catch
+            If fs IsNot Nothing Then fs.Close()
             ' Style 16 + 0 is a critical icon with an OK button only.
             MsgBox("An error occurred while trying to save this map.", 16 + 0, vbNullString)
         End Try
@@ -495,6 +497,10 @@ Public Module Core
         smallMap.Save(filename, Drawing.Imaging.ImageFormat.Png)
 
         ' Destroy.
+        smallMap.Dispose()
+        smallG.Dispose()
+        Map.Dispose()
+        pn_Temp.Dispose()
         smallMap = Nothing
         smallG = Nothing
         Map = Nothing
@@ -517,6 +523,7 @@ Public Module Core
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\" & filename) = True Then
             Dim rd As New StreamReader(Application.StartupPath & "\" & filename)
             result = rd.ReadToEnd()
+            rd.Close()
         End If
         Return result
     End Function

@@ -202,6 +202,7 @@ Public Class SquareRoom
 
         'Center the room's name
         lbl_RoomName.Left = CInt((Me.Width / 2) - (v_Graphics.MeasureString(lbl_RoomName.Text, lbl_RoomName.Font, 1000).Width / 2))
+        v_Graphics.Dispose()
 
         'If the room's name is empty, hide the label, and visa-versa
         If lbl_RoomName.Text.Length = 0 Then

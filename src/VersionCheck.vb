@@ -8,7 +8,7 @@ Public Module VersionCheck
     ''' </summary>
     Public Function CheckForNewVersion() As String
 
-        Dim client As WebClient
+        Dim client As WebClient = Nothing
         Try
             client = New WebClient()
             client.Headers.Add("Content-Type", "application/x-www-form-urlencoded")
@@ -17,6 +17,8 @@ Public Module VersionCheck
             CheckForNewVersion = System.Text.Encoding.ASCII.GetString(responseArray)
         Catch
             CheckForNewVersion = ""
+        Finally
+            If client IsNot Nothing Then client.Dispose()
         End Try
     End Function
 End Module
