@@ -68,8 +68,8 @@ Public Class RoomTests
                                     closer.Stop()
                                     Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.Cancel
                                 End Sub
-        closer.Start()
         window_Data.tc_Data.SelectedTab = window_Data.TabPage5
+        closer.Start()
         window_Data.btn_BackColor.PerformClick()
         Assert.Equal(Color.Red, shape.ShapeBackColor)
     End Sub
