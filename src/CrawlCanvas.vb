@@ -14,13 +14,13 @@ Public Class CrawlCanvas
         MyBase.DoubleBuffered = True
 
         'Adds a event
-        AddHandler Scroll, AddressOf Class1_Scroll
+        AddHandler Scroll, AddressOf CrawlCanvas_Scroll
     End Sub
 
     ''' <summary>
     ''' DisplayRectangle.X and Y hold the current scroll offset, which is zero or negative.
     ''' </summary>
-    Private Sub Class1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub CrawlCanvas_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
         'Gets the scroll position
         newLocation.X = Me.DisplayRectangle.X
         newLocation.Y = Me.DisplayRectangle.Y

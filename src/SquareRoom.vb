@@ -36,7 +36,7 @@ Public Class SquareRoom
         End Set
     End Property
 
-    Private Sub CircleRoom_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub SquareRoom_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ProcessRoomMouseUp(sender, e)
     End Sub
 
@@ -58,7 +58,7 @@ Public Class SquareRoom
 
     End Sub
 
-    Private Sub Circle_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseDown
+    Private Sub Square_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseDown
         ProcessRoomMouseDown(sender, e)
     End Sub
 
@@ -117,11 +117,11 @@ Public Class SquareRoom
         End If
     End Sub
 
-    Private Sub Circle_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseMove
+    Private Sub Square_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseMove
         ProcessRoomMouseMove(sender, e)
     End Sub
 
-    Private Sub Circle_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseUp
+    Private Sub Square_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Square.MouseUp
         ProcessRoomMouseUp(sender, e)
     End Sub
 

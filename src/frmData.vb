@@ -30,7 +30,7 @@ Public Class frmData
     End Sub
 
     ' when a mouse enters any of the room shape objects...
-    Private Sub os_RoomShape_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles rs_SquareRoom.MouseEnter, os_CircleRoom.MouseEnter
+    Private Sub RoomShape_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles rs_SquareRoom.MouseEnter, os_CircleRoom.MouseEnter
 
         ' if this one object is not yellow (i.e. is not selected)...
         If CType(sender.backcolor, Color) <> Color.Yellow Then
@@ -39,7 +39,7 @@ Public Class frmData
     End Sub
 
     ' when the mouse leaves any of the room shape objects...
-    Private Sub os_RoomShape_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rs_SquareRoom.MouseLeave, os_CircleRoom.MouseLeave
+    Private Sub RoomShape_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rs_SquareRoom.MouseLeave, os_CircleRoom.MouseLeave
 
         ' if this one object is not yellow (i.e. is not selected)...
         If CType(sender.backcolor, Color) <> Color.Yellow Then
