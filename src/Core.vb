@@ -440,42 +440,41 @@ Public Module Core
         pn_Temp.Size = New Size(2048, 2048)
         pn_Temp.BackColor = Color.DimGray
         Dim roomNumber As Integer = 1
-        For Each RoomData As RoomData In Levels(level).Rooms
+        For Each room As RoomData In Levels(level).Rooms
             Dim newContainer As New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
             Dim newRoom As Object = New Object
-            Dim Label As New Label()
-            Label.BorderStyle = BorderStyle.FixedSingle
-            Label.Font = New Font("Tahoma", 22, FontStyle.Regular)
-            Label.AutoSize = True
-            Label.BackColor = Color.White
-            If Not RoomData.Name Is Nothing Then
-                Select Case RoomData.Shape
+            Dim lbl_RoomNumber As New Label()
+            lbl_RoomNumber.BorderStyle = BorderStyle.FixedSingle
+            lbl_RoomNumber.Font = New Font("Tahoma", 22, FontStyle.Regular)
+            lbl_RoomNumber.AutoSize = True
+            lbl_RoomNumber.BackColor = Color.White
+            If Not room.Name Is Nothing Then
+                Select Case room.Shape
                     Case enumRoomShapes.Circle
                         newRoom = New Microsoft.VisualBasic.PowerPacks.OvalShape()
                     Case enumRoomShapes.Square
                         newRoom = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
                 End Select
-                Dim newCorridor As New Microsoft.VisualBasic.PowerPacks.RectangleShape()
-                Label.Text = roomNumber
-                Label.Location = RoomData.Location
-                newContainer.Size = RoomData.Size
-                newContainer.BackColor = RoomData.BackColor
-                newContainer.Location = RoomData.Location
+                lbl_RoomNumber.Text = roomNumber
+                lbl_RoomNumber.Location = room.Location
+                newContainer.Size = room.Size
+                newContainer.BackColor = room.BackColor
+                newContainer.Location = room.Location
                 newContainer.Shapes.Add(newRoom)
                 ' Set some data for the new room.
                 With newRoom
                     .FillColor = Color.Black
-                    .Size = RoomData.Size
-                    .Location = RoomData.Location
-                    .FillStyle = RoomData.FillStyle
+                    .Size = room.Size
+                    .Location = room.Location
+                    .FillStyle = room.FillStyle
                     .BackStyle = Microsoft.VisualBasic.PowerPacks.BackStyle.Opaque
-                    .BackColor = RoomData.BackColor
+                    .BackColor = room.BackColor
                 End With
                 pn_Temp.Controls.Add(newContainer)
                 ' The label rule must match the numbering rule in SaveCrawlNotesHTMLFile.
-                If RoomData.Title.Length > 0 And RoomData.IsCorridor = False Then
-                    pn_Temp.Controls.Add(Label)
-                    Label.SendToBack()
+                If room.Title.Length > 0 And room.IsCorridor = False Then
+                    pn_Temp.Controls.Add(lbl_RoomNumber)
+                    lbl_RoomNumber.SendToBack()
                     roomNumber += 1
                 End If
             End If
