@@ -378,8 +378,7 @@ Public Module Core
             data = Nothing
         Catch
             If fs IsNot Nothing Then fs.Close()
-            ' Style 16 + 0 is a critical icon with an OK button only.
-            MsgBox("An error occurred while trying to save this map.", 16 + 0, vbNullString)
+            MsgBox("An error occurred while trying to save this map.", MsgBoxStyle.Critical, vbNullString)
         End Try
     End Sub
 

@@ -109,7 +109,7 @@ Public Class frmData
                 rtb_Creatures.Text = .Monsters
                 rtb_Items.Text = .Items
                 pn_BackColor.BackColor = .BackColor
-                ' Solid is stored as -1 rather than as a list position, so it is mapped back
+                ' Solid is stored as its enum value, not a list position, so it is mapped back
                 ' through SolidIndex. Every other style is stored as its combo index (see
                 ' cmb_FillStyle_SelectedIndexChanged), so the stored value and the list order must
                 ' stay in step.
@@ -235,9 +235,9 @@ Public Class frmData
         If SelectedRoom IsNot Nothing Then
 
             If cmb_FillStyle.Text = "Solid" Then
-                ' Solid is kept as -1 and every other style as its combo index. UpdateRoomInfo
+                ' Solid is kept as itself and every other style as its combo index. UpdateRoomInfo
                 ' relies on this mapping to restore the selection.
-                SelectedRoom.ShapeFillStyle = -1
+                SelectedRoom.ShapeFillStyle = FillStyle.Solid
                 SelectedRoom.FixSelectColors()
             Else
                 SelectedRoom.ShapeFillStyle = cmb_FillStyle.SelectedIndex
