@@ -426,8 +426,7 @@ Public Module Core
     ''' Only LF becomes &lt;br/&gt;. Any CR is left in the text, where HTML treats it as whitespace.
     ''' </summary>
     Private Function AddBR(ByVal str As String) As String
-        str = str.Replace(vbLf, "<br/>")
-        Return str
+        Return str.Replace(vbLf, "<br/>")
     End Function
 
     ''' <summary>
@@ -512,8 +511,7 @@ Public Module Core
     ''' 12.5ft and 2.5 squares.
     ''' </summary>
     Public Function GetRoomSize(ByVal rS As Size) As String
-        Dim rData As String = (rS.Width / 16 * 5) & "ft x " & (rS.Height / 16 * 5) & "ft, " & (rS.Width / 16) & " squares by " & (rS.Height / 16) & " squares"
-        Return rData
+        Return (rS.Width / 16 * 5) & "ft x " & (rS.Height / 16 * 5) & "ft, " & (rS.Width / 16) & " squares by " & (rS.Height / 16) & " squares"
     End Function
 
     Private Function GetExternalHTML(ByVal filename As String) As String

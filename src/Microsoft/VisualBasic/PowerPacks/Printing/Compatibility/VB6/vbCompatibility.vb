@@ -137,12 +137,12 @@ Public Module PrinterObjectConstants
     ''' </summary>
     Public Const vbPRPSUser As Short = 256
     ''' <summary>
-    ''' Quality values run from -1 to -4. CShort keeps each negative constant typed as Short.
+    ''' Quality values run from -1 to -4.
     ''' </summary>
-    Public Const vbPRPQDraft As Short = CShort(-1)
-    Public Const vbPRPQLow As Short = CShort(-2)
-    Public Const vbPRPQMedium As Short = CShort(-3)
-    Public Const vbPRPQHigh As Short = CShort(-4)
+    Public Const vbPRPQDraft As Short = -1
+    Public Const vbPRPQLow As Short = -2
+    Public Const vbPRPQMedium As Short = -3
+    Public Const vbPRPQHigh As Short = -4
 End Module
 
 ''' <summary>
